@@ -15,8 +15,9 @@ Public Class FeedsManager
     End Function
 
     Public Sub DeleteFeed(ByVal Path As String)
-        If Not File.Exists(Locate(Path)) Then Throw New FileNotFoundException("No feed at " & Path)
-        File.Delete(Locate(Path))
+        Dim Feed As String = Locate(Path)
+        If Not File.Exists(Feed) Then Throw New FileNotFoundException("No feed at " & Path)
+        File.Delete(Feed)
     End Sub
 
     Public Sub DeleteFolder(ByVal Path As String)
