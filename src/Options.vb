@@ -44,6 +44,7 @@ Public Class Options
         Return TN
     End Function
     Private Sub RemoveButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RemoveButton.Click
+        If TreeView1.SelectedNode Is Nothing Then Exit Sub
         Try
             ' A node's Name does not say whether it is a feed or a folder, so deletion is tried as
             ' a feed first and any failure is taken to mean a folder.
@@ -56,20 +57,36 @@ Public Class Options
 
     Private Sub AddFolderButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AddFolderButton.Click
         Dim FolderName As String = InputBox("Please enter folder name")
+        If FolderName = "" Then Exit Sub
 
-        ' Needs a selected node whose Name is a folder path.
-        Dim Folder As Microsoft.Feeds.Interop.IFeedFolder = FeedsManager.GetFolder(TreeView1.SelectedNode.Name)
-        Folder.CreateSubfolder(FolderName)
+        Dim Folder As Microsoft.Feeds.Interop.IFeedFolder = SelectedFolder()
+        Try
+            Folder.CreateSubfolder(FolderName)
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
         UpdateTree()
     End Sub
 
     Private Sub AddButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AddButton.Click
         Dim FeedName As String = InputBox("Please enter Feed Name")
+        If FeedName = "" Then Exit Sub
         Dim Addy As String = InputBox("Please enter Feed Address")
+        If Addy = "" Then Exit Sub
 
-        ' Needs a selected node whose Name is a folder path.
-        Dim Folder As Microsoft.Feeds.Interop.IFeedFolder = FeedsManager.GetFolder(TreeView1.SelectedNode.Name)
-        Folder.CreateFeed(FeedName, Addy)
+        Dim Folder As Microsoft.Feeds.Interop.IFeedFolder = SelectedFolder()
+        Try
+            Folder.CreateFeed(FeedName, Addy)
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
         UpdateTree()
     End Sub
+
+    ' The folder to add to: the selected folder, a selected feed's folder, else the root folder.
+    Private Function SelectedFolder() As Microsoft.Feeds.Interop.IFeedFolder
+        Dim Selected As TreeNode = TreeView1.SelectedNode
+        If Selected IsNot Nothing AndAlso Selected.ImageIndex = 0 Then Selected = Selected.Parent
+        Return FeedsManager.GetFolder(If(Selected Is Nothing, "", Selected.Name))
+    End Function
 End Class

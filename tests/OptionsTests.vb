@@ -6,6 +6,9 @@ Public Class OptionsTests
 
     Private ReadOnly Store As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
     Private ReadOnly Dialog As New RSS_Feed_Popper.Options
+    Private ReadOnly Replies As New Queue(Of String)
+    Private ReadOnly Ticker As New Timer With {.Interval = 50}
+    Private Closed As Integer
 
     Public Sub New()
         Directory.CreateDirectory(Path.Combine(Store, "News", "Tech"))
@@ -13,9 +16,12 @@ Public Class OptionsTests
         File.WriteAllText(Path.Combine(Store, "News", "Tech news"), "http://example.org/tech")
         Environment.SetEnvironmentVariable("FEEDS_STORE", Store)
         Dialog.Show()
+        AddHandler Ticker.Tick, AddressOf Reply
+        Ticker.Start()
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        Ticker.Dispose()
         Dialog.Dispose()
         Directory.Delete(Store, True)
     End Sub
@@ -24,18 +30,24 @@ Public Class OptionsTests
         Return Dialog.TreeView1.Nodes.Find(Name, True).Single()
     End Function
 
-    ' Answers each InputBox that the next click opens, in order.
+    ' Answers the InputBoxes that the next click opens, in order.
     Private Sub Answer(ByVal ParamArray Answers() As String)
-        Dim Queue As New Queue(Of String)(Answers)
-        Dim Ticker As New Timer With {.Interval = 50}
-        AddHandler Ticker.Tick, Sub()
-                                    Dim Box As Form = Application.OpenForms(Application.OpenForms.Count - 1)
-                                    If Box Is Dialog OrElse Queue.Count = 0 Then Return
-                                    Box.Controls.OfType(Of TextBox)().Single().Text = Queue.Dequeue()
-                                    CType(Box.AcceptButton, Button).PerformClick()
-                                    If Queue.Count = 0 Then Ticker.Stop()
-                                End Sub
-        Ticker.Start()
+        Array.ForEach(Answers, AddressOf Replies.Enqueue)
+    End Sub
+
+    ' Fills an open InputBox with the next answer; closes and counts a message box, or an InputBox
+    ' with no answer left.
+    Private Sub Reply(ByVal sender As Object, ByVal e As EventArgs)
+        Dim Box As Form = Application.OpenForms(Application.OpenForms.Count - 1)
+        If Not Box.Modal Then Return
+        Dim Input As TextBox = Box.Controls.OfType(Of TextBox)().SingleOrDefault()
+        If Input Is Nothing OrElse Replies.Count = 0 Then
+            Closed += 1
+            Box.Close()
+        Else
+            Input.Text = Replies.Dequeue()
+            CType(Box.AcceptButton, Button).PerformClick()
+        End If
     End Sub
 
     <Fact>
@@ -55,6 +67,30 @@ Public Class OptionsTests
         Dialog.AddButton.PerformClick()
         Assert.Equal("http://example.org/world", File.ReadAllText(Path.Combine(Store, "News", "World")))
         Assert.Equal("World", Node("News\World").Text)
+
+        ' A name already in the folder is refused with a message, and the feed keeps its address.
+        Dialog.TreeView1.SelectedNode = Node("News")
+        Answer("World", "http://example.org/other")
+        Dialog.AddButton.PerformClick()
+        Assert.Equal("http://example.org/world", File.ReadAllText(Path.Combine(Store, "News", "World")))
+        Assert.Equal(1, Closed)
+
+        ' A selected feed's folder takes it, the root folder with nothing selected, and a
+        ' cancelled name or address adds nothing.
+        Dialog.TreeView1.SelectedNode = Node("News\Tech news")
+        Answer("Local", "http://example.org/local")
+        Dialog.AddButton.PerformClick()
+        Assert.True(File.Exists(Path.Combine(Store, "News", "Local")))
+        Dialog.TreeView1.SelectedNode = Nothing
+        Answer("Top", "http://example.org/top")
+        Dialog.AddButton.PerformClick()
+        Assert.True(File.Exists(Path.Combine(Store, "Top")))
+        Answer("")
+        Dialog.AddButton.PerformClick()
+        Answer("Unsent", "")
+        Dialog.AddButton.PerformClick()
+        Assert.False(File.Exists(Path.Combine(Store, "Unsent")))
+        Assert.Equal(1, Closed)
     End Sub
 
     <Fact>
@@ -64,10 +100,29 @@ Public Class OptionsTests
         Dialog.AddFolderButton.PerformClick()
         Assert.True(Directory.Exists(Path.Combine(Store, "News", "Sports")))
         Assert.Equal(1, Node("News\Sports").ImageIndex)
+
+        Dialog.TreeView1.SelectedNode = Node("Root feed")
+        Answer("Local")
+        Dialog.AddFolderButton.PerformClick()
+        Assert.True(Directory.Exists(Path.Combine(Store, "Local")))
+        Dialog.TreeView1.SelectedNode = Nothing
+        Answer("")
+        Dialog.AddFolderButton.PerformClick()
+        Assert.Equal(2, Directory.GetDirectories(Store).Length)
+        Assert.Equal(0, Closed)
+
+        ' The name of a feed in the folder is refused with a message.
+        Dialog.TreeView1.SelectedNode = Node("News")
+        Answer("Tech news")
+        Dialog.AddFolderButton.PerformClick()
+        Assert.Equal(1, Closed)
     End Sub
 
     <Fact>
     Public Sub RemoveDeletesAFeedOrAFolderWithItsContent()
+        Dialog.TreeView1.SelectedNode = Nothing
+        Dialog.RemoveButton.PerformClick()
+        Assert.Equal(2, Dialog.TreeView1.Nodes.Count)
         Dialog.TreeView1.SelectedNode = Node("Root feed")
         Dialog.RemoveButton.PerformClick()
         Assert.False(File.Exists(Path.Combine(Store, "Root feed")))

@@ -60,7 +60,9 @@ Public Class IFeedFolder
     End Property
 
     Public Sub CreateFeed(ByVal Name As String, ByVal Url As String)
-        File.WriteAllText(FeedsManager.Locate(Join(Name)), Url)
+        Dim Feed As String = FeedsManager.Locate(Join(Name))
+        If File.Exists(Feed) Then Throw New IOException("There is a feed named " & Name & " already")
+        File.WriteAllText(Feed, Url)
     End Sub
 
     Public Sub CreateSubfolder(ByVal Name As String)
