@@ -35,11 +35,11 @@ Public Class Options
         ' The Name holds the folder path so the buttons can look this folder up from the selected
         ' node.
         TN.Name = Folder.Path
-        For Each Fee As Microsoft.Feeds.Interop.IFeed In Folder.Feeds
-            TN.Nodes.Add(Fee.Path, Fee.Name, 0)
+        For Each Feed As Microsoft.Feeds.Interop.IFeed In Folder.Feeds
+            TN.Nodes.Add(Feed.Path, Feed.Name, 0)
         Next
-        For Each fold As Microsoft.Feeds.Interop.IFeedFolder In Folder.Subfolders
-            TN.Nodes.Add(GetFolders(fold))
+        For Each Subfolder As Microsoft.Feeds.Interop.IFeedFolder In Folder.Subfolders
+            TN.Nodes.Add(GetFolders(Subfolder))
         Next
         Return TN
     End Function
@@ -71,12 +71,12 @@ Public Class Options
     Private Sub AddButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AddButton.Click
         Dim FeedName As String = InputBox("Please enter Feed Name")
         If FeedName = "" Then Exit Sub
-        Dim Addy As String = InputBox("Please enter Feed Address")
-        If Addy = "" Then Exit Sub
+        Dim FeedAddress As String = InputBox("Please enter Feed Address")
+        If FeedAddress = "" Then Exit Sub
 
         Dim Folder As Microsoft.Feeds.Interop.IFeedFolder = SelectedFolder()
         Try
-            Folder.CreateFeed(FeedName, Addy)
+            Folder.CreateFeed(FeedName, FeedAddress)
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
